@@ -64,6 +64,10 @@ Public Class Form1Tests
         Source.SelectedItems.Clear()
         Item.Selected = True
         Raise(Source, "OnItemDrag", New ItemDragEventArgs(MouseButtons.Left, Item))
+        Release(Target, ToIndex)
+    End Sub
+
+    Private Sub Release(ByVal Target As ListView, ByVal ToIndex As Integer)
         Dim Spot As Drawing.Rectangle = Target.Items(Math.Min(ToIndex, Target.Items.Count - 1)).Bounds
         If ToIndex >= Target.Items.Count Then Spot.Offset(0, Spot.Height)
         Raise(Target, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, Spot.X + 5, Spot.Y + Spot.Height \ 2, 0))
@@ -149,6 +153,40 @@ Public Class Form1Tests
         Drag(LVLeft, 0, LVRight, 3)
         Assert.Equal("a2", Texts(LVLeft))
         Assert.Equal("b1 a2 a1", Texts(LVRight))
+    End Sub
+
+    <Fact>
+    Public Sub FinishedDragMovesNothingOnLaterClick()
+        Dim Clicked As ListView = Nothing
+        AddHandler Dlv.ClickedListView, Sub(sender As Object, ByRef LV As ListView, e As EventArgs) Clicked = LV
+        Fill("左", "a1", "a2", "a3", "a4")
+        Fill("右", "b1", "b2")
+        Drag(LVLeft, 2, LVLeft, 0)
+        Assert.Equal("a3 a1 a2 a4", Texts(LVLeft))
+
+        ClickOn(LVRight, 1)
+        Release(LVRight, 1)
+        Assert.Same(LVRight, Clicked)
+        Assert.Equal("a3 a1 a2 a4", Texts(LVLeft))
+        Assert.Equal("b1 b2", Texts(LVRight))
+    End Sub
+
+    <Fact>
+    Public Sub VetoedDragOrDropMovesNothing()
+        Dim Veto As String = "drag"
+        AddHandler Dlv.CheckDragItem, Sub(sender As Object, ByRef Cancel As Boolean, ByRef Item As ListViewItem, e As ItemDragEventArgs) Cancel = (Veto = "drag")
+        AddHandler Dlv.CheckDropItem, Sub(sender As Object, ByRef Cancel As Boolean, ByRef Item As ListViewItem, e As MouseEventArgs) Cancel = (Veto = "drop")
+        Fill("左", "a1", "a2")
+        Fill("右", "b1")
+        Drag(LVLeft, 0, LVRight, 1)
+        Assert.Equal("a1 a2", Texts(LVLeft))
+
+        Veto = "drop"
+        Drag(LVLeft, 0, LVRight, 1)
+        Veto = ""
+        Release(LVRight, 1)
+        Assert.Equal("a1 a2", Texts(LVLeft))
+        Assert.Equal("b1", Texts(LVRight))
     End Sub
 
     <Fact>

@@ -192,7 +192,7 @@ Public Class DoubleListView
 
         mCancel = False
         RaiseEvent CheckDragItem(sender, mCancel, mDragItem, e)
-        If mCancel Then Exit Sub
+        If mCancel Then Me.mDragItem = Nothing
 
     End Sub
 
@@ -202,12 +202,14 @@ Public Class DoubleListView
         If IsNothing(Me.mDragItem) Then Exit Sub
         mCancel = False
         RaiseEvent CheckDropItem(sender, mCancel, mDragItem, e)
-        If mCancel Then Exit Sub
-        If LV Is ActiveListView Then
-            Me.DragToItem(mDragItemIndex, mDragItem, LV, e.X, e.Y)
-        Else
-            Me.AddDragItem(LV, mDragItem)
+        If Not mCancel Then
+            If LV Is ActiveListView Then
+                Me.DragToItem(mDragItemIndex, mDragItem, LV, e.X, e.Y)
+            Else
+                Me.AddDragItem(LV, mDragItem)
+            End If
         End If
+        Me.mDragItem = Nothing
     End Sub
 
     Private Sub LVLeft_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles LVLeft.Click, LVRight.Click
