@@ -153,6 +153,14 @@ Public Class Form1Tests
         Drag(LVLeft, 0, LVRight, 3)
         Assert.Equal("a2", Texts(LVLeft))
         Assert.Equal("b1 a2 a1", Texts(LVRight))
+
+        Press("左", "a3")
+        LVLeft.Items(0).Selected = True
+        LVLeft.Items(1).Selected = True
+        Raise(LVLeft, "OnItemDrag", New ItemDragEventArgs(MouseButtons.Left, LVLeft.Items(1)))
+        Release(LVRight, 3)
+        Assert.Equal("a2", Texts(LVLeft))
+        Assert.Equal("b1 a2 a1 a3", Texts(LVRight))
     End Sub
 
     <Fact>

@@ -185,7 +185,7 @@ Public Class DoubleListView
         mActiveListView = CType(sender, System.Windows.Forms.ListView)
 
         If Me.ActiveListView.SelectedItems.Count > 0 Then
-            Me.mDragItemIndex = Me.ActiveListView.SelectedItems(0).Index
+            Me.mDragItemIndex = CType(e.Item, System.Windows.Forms.ListViewItem).Index
         End If
 
         Me.mDragItem = CType(e.Item, System.Windows.Forms.ListViewItem).Clone
