@@ -125,42 +125,35 @@ Public Class DoubleListView
 
     Private Sub DragToItem(ByVal FromIndex As Integer, ByVal FromItem As System.Windows.Forms.ListViewItem, _
                            ByRef CurListView As ListView, ByVal X As Integer, ByVal y As Integer)
-        Dim MoveItem As Integer
-        Dim I As ListViewItem
-        Dim II As ListViewItem
+        Dim ToItem As ListViewItem
         Dim Ind As Integer
         If FromItem Is Nothing Then Exit Sub
         With CurListView
             If .SelectedItems.Count <> 1 Then Exit Sub
-            MoveItem = .SelectedItems.Item(0).Index
-            I = FromItem
-            II = .GetItemAt(X, y)
-            If I Is II Then Exit Sub
+            ToItem = .GetItemAt(X, y)
+            If FromItem Is ToItem Then Exit Sub
 
-            If I Is Nothing Or II Is Nothing Then Exit Sub
+            If FromItem Is Nothing Or ToItem Is Nothing Then Exit Sub
 
-            If FromIndex < II.Index Then
-                For Ind = FromIndex To II.Index - 1
-                    II = .Items.Item(Ind)
-                    II.Selected = True
+            If FromIndex < ToItem.Index Then
+                For Ind = FromIndex To ToItem.Index - 1
+                    .Items.Item(Ind).Selected = True
                     MoveToDownItem()
                 Next
             Else
-                For Ind = FromIndex To II.Index + 1 Step -1
-                    II = .Items.Item(Ind)
-                    II.Selected = True
+                For Ind = FromIndex To ToItem.Index + 1 Step -1
+                    .Items.Item(Ind).Selected = True
                     MoveToUpItem()
                 Next
             End If
-            I.Selected = True
-            I.Focused = True
+            FromItem.Selected = True
+            FromItem.Focused = True
             Me.ActiveListView.Focus()
         End With
     End Sub
 
     Protected Overridable Function AddDragItem(ByRef LV As ListView, ByRef Value As ListViewItem) As Boolean
         Dim Ind As Integer
-        Dim Result As Boolean = False
         Dim Exists As Boolean = False
         If Not Me.mDragItem Is Nothing Then
             For Ind = 0 To LV.Items.Count - 1
@@ -176,8 +169,7 @@ Public Class DoubleListView
         End If
         Me.mDragItem = Nothing
 
-        Result = True
-        Return Result
+        Return True
     End Function
 
     Private Sub DoubleListView_ItemDrag(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ItemDragEventArgs) Handles LVLeft.ItemDrag, LVRight.ItemDrag

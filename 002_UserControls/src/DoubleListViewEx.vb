@@ -71,17 +71,14 @@ Public Class DoubleListViewEx
     End Sub
 
     Private Sub ToolBar1_ButtonClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs) Handles ToolBar1.ButtonClick
-        Dim buttonName As String
-
         '
         ' ボタンが押されたことを通知
         '
         RaiseEvent ToolButtonClick(sender, e)
 
-        buttonName = e.Button.Text
         ' Dispatch is on the caption text, so renaming a button in the designer silently disables
         ' it. Host handlers of ToolButtonClick have already run and see the lists unchanged.
-        Select Case buttonName
+        Select Case e.Button.Text
 
             Case "右"
                 SetItemValue(SideBy.Right, mAddItem)
