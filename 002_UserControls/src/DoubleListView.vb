@@ -90,34 +90,34 @@ Public Class DoubleListView
     End Sub
 
     Private Sub MoveToUpItem()
-        Dim temp As Integer
+        Dim SelectedIndex As Integer
         Dim Item As ListViewItem
         Dim Item2 As ListViewItem
         If Me.ActiveListView.SelectedItems.Count <> 1 Then Exit Sub
         If Me.ActiveListView.SelectedItems.Item(0).Index = 0 Then Exit Sub
-        temp = Me.ActiveListView.SelectedItems(0).Index
+        SelectedIndex = Me.ActiveListView.SelectedItems(0).Index
         Item = Me.ActiveListView.SelectedItems(0).Clone
-        Item2 = Me.ActiveListView.Items(temp - 1).Clone
+        Item2 = Me.ActiveListView.Items(SelectedIndex - 1).Clone
         If Item Is Item2 Then Exit Sub
-        Me.ActiveListView.Items.Item(temp - 1) = Item
-        Me.ActiveListView.Items.Item(temp) = Item2
+        Me.ActiveListView.Items.Item(SelectedIndex - 1) = Item
+        Me.ActiveListView.Items.Item(SelectedIndex) = Item2
         Item.Selected = True
         Item.Focused = True
         Me.ActiveListView.Focus()
     End Sub
 
     Private Sub MoveToDownItem()
-        Dim temp As Integer
+        Dim SelectedIndex As Integer
         Dim Item As ListViewItem
         Dim Item2 As ListViewItem
         If Me.ActiveListView.SelectedItems.Count <> 1 Then Exit Sub
         If Me.ActiveListView.SelectedItems.Item(0).Index = Me.ActiveListView.Items.Count - 1 Then Exit Sub
-        temp = Me.ActiveListView.SelectedItems(0).Index
+        SelectedIndex = Me.ActiveListView.SelectedItems(0).Index
         Item = Me.ActiveListView.SelectedItems(0).Clone
-        Item2 = Me.ActiveListView.Items(temp + 1).Clone
+        Item2 = Me.ActiveListView.Items(SelectedIndex + 1).Clone
         If Item Is Item2 Then Exit Sub
-        Me.ActiveListView.Items.Item(temp + 1) = Item
-        Me.ActiveListView.Items.Item(temp) = Item2
+        Me.ActiveListView.Items.Item(SelectedIndex + 1) = Item
+        Me.ActiveListView.Items.Item(SelectedIndex) = Item2
         Item.Selected = True
         Item.Focused = True
         Me.ActiveListView.Focus()
